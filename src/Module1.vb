@@ -1,0 +1,56 @@
+Imports System.Xml
+Imports System.Xml.Schema
+
+Module Module1
+
+    Public Property Xvalidationerrors As String
+    Private document As XmlDocument
+    Public Function LoadValidatedXmlDocument(strXML As String, xsdPath As String) As XmlDocument
+        If ValidateXML(strXML, xsdPath) = True Then
+            Dim i = countnodes(document.ChildNodes)
+            MsgBox("XML file " & strXML & vbNewLine & "with " & i & " nodes checked OK" & vbNewLine & "against " & xsdPath)
+        Else
+            MsgBox("Failed: " + Xvalidationerrors)
+        End If
+        Return document
+    End Function
+
+    Public Function ValidateXML(strXML As String, xsdPath As String) As Boolean
+        Try
+            Dim reader As XmlReader = XmlReader.Create(xsdPath)
+            Dim doc As New XmlDocument
+            document = New XmlDocument
+            ' External DTDs and entities are not fetched while loading.
+            document.XmlResolver = Nothing
+            document.Load(strXML)
+            document.Schemas.Add("", reader)
+            document.Validate(AddressOf ValidationEventHandler)
+            ' Validate reports problems through the handler instead of throwing, so empty error
+            ' text means the document passed.
+            If Xvalidationerrors = "" Then
+                Return True
+            Else
+                Return False
+            End If
+        Catch e As Exception
+            ' Load or schema failures replace any collected messages with the exception text.
+            Xvalidationerrors = e.Message
+            Return False
+        End Try
+    End Function
+    'check whether there are errors
+    Public Sub ValidationEventHandler(ByVal sender As Object, ByVal e As ValidationEventArgs)
+        Xvalidationerrors = Xvalidationerrors & e.Message & System.Environment.NewLine
+    End Sub
+    ''' <summary>
+    ''' Each call adds 1 for its list, so a root with two leaf children gives 4, one more than the
+    ''' node count.
+    ''' </summary>
+    Private Function countnodes(childs As XmlNodeList) As Integer
+        Dim ni = 1
+        For Each child As XmlNode In childs
+            ni = ni + countnodes(child.ChildNodes())
+        Next
+        Return ni
+    End Function
+End Module
