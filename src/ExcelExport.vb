@@ -88,11 +88,9 @@ Public Class ExcelExport
         sh.Cells(iLine, 7) = "Type"
 
         iLine = 3
-        Dim ix As Integer = 1
 
         For Each xnode As Nodes In xNodes
-            ' Column 1 gets the 1-based position in the list, not the node's LineNumber.
-            sh.Cells(iLine, 1) = ix
+            sh.Cells(iLine, 1) = xnode.LineNumber
             sh.Cells(iLine, 2) = xnode.Level
             sh.Cells(iLine, 3) = xnode.Parent
             sh.Cells(iLine, 4) = xnode.Name
@@ -105,7 +103,6 @@ Public Class ExcelExport
             End If
 
             iLine += 1
-            ix += 1
         Next
         If My.Settings.Grouping = True Then
             ' 3 is the sheet row of the first node, matching the start of iLine.

@@ -23,6 +23,8 @@ Public Class Form1
 
         Me.Text = fileXSD
 
+        ' The grid ignores the list it already holds, so it is unbound first to show the new rows.
+        DataGridView1.DataSource = Nothing
         DataGridView1.DataSource = DestNodes
         DataGridView1.Refresh()
 
@@ -126,7 +128,7 @@ Public Class Form1
 
         ' The checks run in order and later ones override earlier ones. minOccurs=0, maxOccurs=5
         ' gives "0..n"; 1/1 gives "1"; 1/unbounded gives "1..n"; 2/2 stays "-".
-        If elem.MaxOccurs > 1 Then xoccur = ("1..n")
+        If elem.MinOccurs = 1 And elem.MaxOccurs > 1 Then xoccur = ("1..n")
         If elem.MinOccurs = 0 Then xoccur = ("0..1")
         If elem.MinOccurs = 0 And elem.MaxOccurs > 1 Then xoccur = ("0..n")
         If elem.MinOccurs = 1 And elem.MaxOccurs = 1 Then xoccur = ("1")
@@ -180,6 +182,8 @@ Public Class Form1
         End If
 
         If xType = "System.Xml.Schema.XmlSchemaChoice" Then
+            ' A choice's elements sit one level below their owning element, like a sequence's.
+            ProcessItemCollection(CType(obj, XmlSchemaChoice).Items, level + 1, xNodes, Vater)
         End If
 
         If xType = "System.Xml.Schema.XmlSchemaSequence" Then

@@ -17,6 +17,8 @@ Module Module1
 
     Public Function ValidateXML(strXML As String, xsdPath As String) As Boolean
         Try
+            ' Messages of an earlier check are dropped, so only this document's errors count.
+            Xvalidationerrors = ""
             Dim reader As XmlReader = XmlReader.Create(xsdPath)
             Dim doc As New XmlDocument
             document = New XmlDocument
@@ -43,13 +45,12 @@ Module Module1
         Xvalidationerrors = Xvalidationerrors & e.Message & System.Environment.NewLine
     End Sub
     ''' <summary>
-    ''' Each call adds 1 for its list, so a root with two leaf children gives 4, one more than the
-    ''' node count.
+    ''' Counts the nodes in the list and below them, so a root with two leaf children gives 3.
     ''' </summary>
     Private Function countnodes(childs As XmlNodeList) As Integer
-        Dim ni = 1
+        Dim ni = 0
         For Each child As XmlNode In childs
-            ni = ni + countnodes(child.ChildNodes())
+            ni = ni + 1 + countnodes(child.ChildNodes())
         Next
         Return ni
     End Function
