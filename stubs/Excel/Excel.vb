@@ -74,7 +74,7 @@ Public Class Sheets
         Return sheet
     End Function
 
-    Public ReadOnly Property Count As Integer
+    Friend ReadOnly Property Count As Integer
         Get
             Return _sheets.Count
         End Get
@@ -154,9 +154,12 @@ Public Class Worksheet
         used.UnionWith(OutlineLevels.Keys)
         For Each row As Integer In used
             Dim line As String = "Row " & row & " level " & If(OutlineLevels.ContainsKey(row), OutlineLevels(row), 0)
+            ' The fill set last on a range over the row is the one that shows.
+            Dim fill As Object = Nothing
             For Each r As Range In _formats
-                If r.Interior.Color IsNot Nothing AndAlso row >= r.Row1 AndAlso row <= r.Row2 Then line &= " fill " & CStr(r.Interior.Color)
+                If r.Interior.Color IsNot Nothing AndAlso row >= r.Row1 AndAlso row <= r.Row2 Then fill = r.Interior.Color
             Next
+            If fill IsNot Nothing Then line &= " fill " & CStr(fill)
             line &= ":"
             If _values.ContainsKey(row) Then
                 For column As Integer = 1 To _values(row).Keys.Max()
@@ -180,10 +183,7 @@ Public Class Range
     Public ReadOnly Property Font As New Font
     Public ReadOnly Property Interior As New Interior
 
-    Public Property ColumnWidth As Object
-        Get
-            Return If(_sheet.ColumnWidths.ContainsKey(Column1), _sheet.ColumnWidths(Column1), Nothing)
-        End Get
+    Public WriteOnly Property ColumnWidth As Object
         Set(ByVal value As Object)
             For column As Integer = Column1 To Column2
                 _sheet.ColumnWidths(column) = value
