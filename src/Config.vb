@@ -34,9 +34,11 @@ Public Class Config
 
         ' ".xsd" becomes the file type "xsd_auto_file" because the first character is cut off, so
         ' the extension must include its dot. Keys are written under HKEY_CURRENT_USER only. Any
-        ' exception returns False with no message, and keys written before it stay in place.
+        ' exception returns False, and keys written before it stay in place.
         If (registerExtensionForCurrentUser(".xsd", Translat, icon_path, "xsd2xls")) Then
             MsgBox(".xsd registered")
+        Else
+            MsgBox(".xsd not registered")
         End If
 
     End Sub

@@ -18,12 +18,13 @@ Public Class ExcelExport
     Public Sub generateExcel(ByVal file As String)
         filename = file
         Dim oWB As Excel.Workbook = Nothing
+        Dim oExcel As Excel.Application = Nothing
 
-        ' Any exception is caught and dropped, and Excel is not closed.
+        ' Any exception is shown to the user, and a hidden Excel is closed.
         Try
             Dim oMissing As Object = System.Reflection.Missing.Value
 
-            Dim oExcel As New Excel.Application()
+            oExcel = New Excel.Application()
             If My.Settings.Foreground Then
                 oExcel.Visible = True
             Else
@@ -47,7 +48,8 @@ Public Class ExcelExport
             oExcel.Visible = True
             oWB.Sheets(1).Select()
         Catch ex As Exception
-
+            If Not oExcel Is Nothing AndAlso Not oExcel.Visible Then oExcel.Quit()
+            MsgBox(ex.Message)
         End Try
     End Sub
 

@@ -7,6 +7,8 @@ Public Class Form1
     Dim fileXSD As String
     Dim fileXML As String
     Dim DestNodes As New List(Of Nodes)
+    ' The complex types whose children are being walked, from the global element down.
+    Dim TypesInWalk As New List(Of XmlSchemaComplexType)
     Dim debug As Integer
 
 
@@ -135,7 +137,7 @@ Public Class Form1
 
         If Not elem.ElementSchemaType.Datatype Is Nothing Then
             Log(level & " Element: " & elem.Name & " Type: " & elem.ElementSchemaType.Datatype.ValueType.Name)
-            xNodes.Add(New Nodes(level, elem.LineNumber, Vater, xoccur, elem.ElementSchemaType.Datatype.ValueType.Name, elem.Name, xdocu))
+            xNodes.Add(New Nodes(level, elem.LineNumber, Vater, xoccur, elem.ElementSchemaType.Datatype.ValueType.Name, elem.QualifiedName.Name, xdocu))
         Else
             Log(level & " Element: " & elem.Name)
 
@@ -144,12 +146,12 @@ Public Class Form1
                 sequence = elemType.ContentTypeParticle.GetType.ToString
 
                 If sequence = "System.Xml.Schema.XmlSchemaSequence" Then
-                    xNodes.Add(New Nodes(level, elem.LineNumber, Vater, xoccur, "Sequence", elem.Name, xdocu))
+                    xNodes.Add(New Nodes(level, elem.LineNumber, Vater, xoccur, "Sequence", elem.QualifiedName.Name, xdocu))
                 Else
-                    xNodes.Add(New Nodes(level, elem.LineNumber, Vater, xoccur, sequence.ToString, elem.Name, xdocu))
+                    xNodes.Add(New Nodes(level, elem.LineNumber, Vater, xoccur, sequence.ToString, elem.QualifiedName.Name, xdocu))
                 End If
             Else
-                xNodes.Add(New Nodes(level, elem.LineNumber, Vater, xoccur, " ", elem.Name, xdocu))
+                xNodes.Add(New Nodes(level, elem.LineNumber, Vater, xoccur, " ", elem.QualifiedName.Name, xdocu))
             End If
         End If
 
@@ -168,7 +170,13 @@ Public Class Form1
 
             ' The particle's type name is passed in so ProcessSchemaObject dispatches on it
             ' without recomputing it. The element name becomes the parent of every child row.
-            ProcessSchemaObject(elemType.ContentTypeParticle, level, xNodes, elem.Name, sequence)
+            ' An element whose type is already being walked above it contains itself; it is
+            ' listed, but its children are not walked again.
+            If Not TypesInWalk.Contains(elemType) Then
+                TypesInWalk.Add(elemType)
+                ProcessSchemaObject(elemType.ContentTypeParticle, level, xNodes, elem.QualifiedName.Name, sequence)
+                TypesInWalk.Remove(elemType)
+            End If
         End If
     End Sub
 
@@ -285,7 +293,8 @@ Public Class Form1
             Return schema
         Catch ex As Exception
             ' Any read or compile failure is shown to the user and yields Nothing, so no rows are
-            ' listed.
+            ' listed. The file is released first.
+            myReader.Close()
             MsgBox(ex.Message)
             Return Nothing
         End Try

@@ -16,10 +16,11 @@ Module Module1
     End Function
 
     Public Function ValidateXML(strXML As String, xsdPath As String) As Boolean
+        Dim reader As XmlReader = Nothing
         Try
             ' Messages of an earlier check are dropped, so only this document's errors count.
             Xvalidationerrors = ""
-            Dim reader As XmlReader = XmlReader.Create(xsdPath)
+            reader = XmlReader.Create(xsdPath)
             Dim doc As New XmlDocument
             document = New XmlDocument
             ' External DTDs and entities are not fetched while loading.
@@ -38,6 +39,9 @@ Module Module1
             ' Load or schema failures replace any collected messages with the exception text.
             Xvalidationerrors = e.Message
             Return False
+        Finally
+            ' The schema file is released whether or not the check passed.
+            If Not reader Is Nothing Then reader.Close()
         End Try
     End Function
     'check whether there are errors

@@ -31,8 +31,7 @@ Public Class Nodes
             ind = ""
             ' Pads with one space per level, e.g. level 3 reads as "   3". CInt still turns the
             ' padded text back into the number, which the grouping in ExcelExport relies on.
-            ' Assigning a value read from here stores the padding too, so the next read pads it
-            ' again.
+            ' The setter drops the padding, so a value read from here can be assigned back.
             For count As Integer = 1 To _Level
                 ind = " " & ind
             Next
@@ -40,7 +39,7 @@ Public Class Nodes
             Return ind & _Level
         End Get
         Set(ByVal value As String)
-            _Level = value
+            _Level = Trim(value)
         End Set
     End Property
     Public Property LineNumber() As String

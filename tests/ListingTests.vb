@@ -1,3 +1,4 @@
+Imports System.Reflection
 Imports Xunit
 
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
@@ -28,5 +29,26 @@ Public Class ListingTests
         Assert.Equal({" 1", "pay"}, {rows(5).Level, rows(5).Name})
         Assert.Equal({"  2", "pay", "cash"}, {rows(6).Level, rows(6).Parent, rows(6).Name})
         Assert.Equal({"  2", "pay", "card"}, {rows(7).Level, rows(7).Parent, rows(7).Name})
+    End Sub
+
+    <Fact>
+    Public Sub ReferencedElementThatContainsItselfIsListedByNameOnce()
+        Dim rows = List(Write("tree.xsd", "<xs:schema xmlns:xs=""http://www.w3.org/2001/XMLSchema""><xs:element name=""tree""><xs:complexType><xs:sequence>" &
+            "<xs:element ref=""tree"" minOccurs=""0""/></xs:sequence></xs:complexType></xs:element></xs:schema>"))
+        Assert.Equal({"root", "tree"}, rows.Select(Function(n) n.Parent))
+        Assert.Equal({"tree", "tree"}, rows.Select(Function(n) n.Name))
+    End Sub
+
+    <Fact>
+    Public Sub GridShowsTheRowsOfASecondSchema()
+        Global.WindowsApplication1.My.MySettings.Default.DirectCall = False
+        Dim flags = BindingFlags.Instance Or BindingFlags.NonPublic
+        Using wnd As New Form1
+            For Each xsd In {Write("small.xsd", "<xs:schema xmlns:xs=""http://www.w3.org/2001/XMLSchema""><xs:element name=""a""/></xs:schema>"), SchemaPath}
+                GetType(Form1).GetField("fileXSD", flags).SetValue(wnd, xsd)
+                GetType(Form1).GetMethod("ProcessXSD", flags).Invoke(wnd, Nothing)
+            Next
+            Assert.Equal(8, wnd.DataGridView1.Rows.Count)
+        End Using
     End Sub
 End Class

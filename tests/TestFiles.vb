@@ -19,7 +19,6 @@ Module TestFiles
 </xs:element>
 </xs:schema>"
 
-    ' ValidateXML leaves its schema reader open, so the schema is written once and then only read.
     Public ReadOnly SchemaPath As String = Write("order.xsd", Schema)
 
     Public Function Order(ByVal id As String) As String
@@ -33,10 +32,10 @@ Module TestFiles
         Return path
     End Function
 
-    Public Function List() As List(Of Nodes)
+    Public Function List(Optional ByVal xsd As String = Nothing) As List(Of Nodes)
         Dim rows As New List(Of Nodes)
         Using wnd As New Form1
-            wnd.TraverseSOM(SchemaPath, rows)
+            wnd.TraverseSOM(If(xsd, SchemaPath), rows)
         End Using
         Return rows
     End Function

@@ -17,6 +17,10 @@ Public Class Application
             If value Then Workbooks.Print(Console.Out)
         End Set
     End Property
+
+    ' The stand-in lives in the program's own process, so there is no Excel process to end.
+    Public Sub Quit()
+    End Sub
 End Class
 
 Public Class Workbooks
