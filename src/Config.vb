@@ -108,7 +108,7 @@ Public Class Config
 
             'No Exception during Execution
             Return True
-        Catch generatedExceptionName As Exception
+        Catch ex As Exception
             'Any Exception occured
             Return False
         End Try
