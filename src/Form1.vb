@@ -54,7 +54,6 @@ Public Class Form1
 
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
         fileXML = openfileXML()
-        Dim doc As New XmlDocument
 
         LoadValidatedXmlDocument(fileXML, fileXSD)
 
@@ -148,7 +147,7 @@ Public Class Form1
                 If sequence = "System.Xml.Schema.XmlSchemaSequence" Then
                     xNodes.Add(New Nodes(level, elem.LineNumber, Vater, xoccur, "Sequence", elem.QualifiedName.Name, xdocu))
                 Else
-                    xNodes.Add(New Nodes(level, elem.LineNumber, Vater, xoccur, sequence.ToString, elem.QualifiedName.Name, xdocu))
+                    xNodes.Add(New Nodes(level, elem.LineNumber, Vater, xoccur, sequence, elem.QualifiedName.Name, xdocu))
                 End If
             Else
                 xNodes.Add(New Nodes(level, elem.LineNumber, Vater, xoccur, " ", elem.QualifiedName.Name, xdocu))

@@ -21,7 +21,6 @@ Module Module1
             ' Messages of an earlier check are dropped, so only this document's errors count.
             Xvalidationerrors = ""
             reader = XmlReader.Create(xsdPath)
-            Dim doc As New XmlDocument
             document = New XmlDocument
             ' External DTDs and entities are not fetched while loading.
             document.XmlResolver = Nothing
