@@ -5,7 +5,7 @@ Imports Xunit
 Public Class ValidationTests
     <Fact>
     Public Sub ValidateXMLReportsOnlyTheCurrentFilesErrors()
-                Dim valid = Write("valid.xml", Order("1"))
+        Dim valid = Write("valid.xml", Order("1"))
         Assert.True(ValidateXML(valid, SchemaPath))
         Assert.False(ValidateXML(Write("invalid.xml", Order("x")), SchemaPath))
         Assert.Contains("'id'", Xvalidationerrors)
